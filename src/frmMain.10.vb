@@ -154,7 +154,7 @@ Partial Public Class frmMain
         objFile.Text = strWork
 
         objFile.OverWrite = False
-        objFile.a(1)
+        objFile.CreateTextFile(1)
 
     End Sub
 

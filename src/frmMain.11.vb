@@ -74,7 +74,7 @@ Partial Public Class frmMain
             For I = 0 To UBound(buffer)
                 ' Trailing CrLf pairs are removed so the last line of a section does not split
                 ' into an extra empty entry.
-                strParse = TruncateEndOfChr10(buffer(I))
+                strParse = tOpen.TrimEndChr10(buffer(I))
                 buffer(I) = strParse
             Next
 

@@ -51,7 +51,7 @@ Partial Public Class frmMain
         Dim StringManip As New StringManipulation
         Dim TextFileInObj As New TextFileIn
 
-        Dim NumberOfLines As Integer = StringManip(TextFileInObj.TrimEndChr10(txtCtrlPropText.Text))
+        Dim NumberOfLines As Integer = StringManip.GetAmountOfLines(TextFileInObj.TrimEndChr10(txtCtrlPropText.Text))
 
         ' A VB array bound is the upper index, so this holds NumberOfLines + 1 slots. The last
         ' slot stays Nothing, which is why the loops below stop at UBound - 1.
