@@ -142,6 +142,8 @@ Partial Public Class frmMain
     ''' check option on.
     ''' </summary>
     Private Sub GetRegistry()
+        ' Mono centres a CenterScreen form after Load, which would undo the saved place below.
+        Me.StartPosition = FormStartPosition.Manual
         Me.Left = CInt(GetSetting("WelsaTor", "Form", "Left", "0"))
         Me.Top = CInt(GetSetting("WelsaTor", "Form", "Top", "0"))
         Me.Width = CInt(GetSetting("WelsaTor", "Form", "Width", "750"))
