@@ -71,9 +71,10 @@ Namespace Global.Selvavo.Custom.Utilities
     End Class
 
     Public Class StringManipulation
-        ' Lines end with vbCrLf, as a multiline TextBox gives them.
+        ' Lines end with vbCrLf, as a multiline TextBox gives them on Windows; Mono's ends the
+        ' lines typed with Enter with vbLf alone.
         Public Function GetTextAsStringArray(ByVal strText As String) As String()
-            Return Split(strText, vbCrLf)
+            Return strText.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
         End Function
 
         Public Function GetAmountOfLines(ByVal strText As String) As Integer

@@ -34,7 +34,8 @@ Public Class JobTests
             Assert.Equal({"X", "Y", "Z"}, lst.Items.Cast(Of String))
             Assert.Equal({80, 60}, {lst.Width, lst.Height})
             Assert.Equal("Hello", Add(f, "Note", "Hello").Text)
-            Dim radio = Add(f, "Radio", "R1" & vbCrLf & "R2")
+            ' Mono's TextBox ends the lines typed with Enter with vbLf alone.
+            Dim radio = Add(f, "Radio", "R1" & vbLf & "R2")
             Assert.Equal({"R1", "R2"}, radio.Controls.Cast(Of RadioButton).Select(Function(r) r.Text))
             Assert.Equal("TextBoxDouble", Add(f, "Double", "1.5", "50").GetType.Name)
             Assert.Equal("42", Add(f, "Integer", "42", "50").Text)
