@@ -20,7 +20,7 @@ Friend Module Ui
             Catch
             End Try
         End If
-        Cryptone.ConfigFile = IO.Path.Combine(IO.Path.GetTempPath(), "WelsaTor.Tests." & Guid.NewGuid.ToString("N"))
+        Cryptone.ConfigFile = TempFile(".cfg")
         If savesUsed >= 0 Then
             Cryptone.blnIsRegistered = False
             Cryptone.blnMnuRegister = True
