@@ -390,8 +390,9 @@ Partial Public Class frmMain
         ' InputBox returns an empty string on Cancel or empty input, which leaves the previous
         ' location unchanged.
         If strInput.Length > 0 Then
-            ' Values outside 0 to 4, such as "7" or "-1", are stored as "4".
-            If CType(strInput, Integer) < 0 Or CType(strInput, Integer) > 4 Then
+            ' Values outside 0 to 4, such as "7" or "-1", and text that is not a number are stored
+            ' as "4".
+            If Not IsNumeric(strInput) OrElse CType(strInput, Integer) < 0 OrElse CType(strInput, Integer) > 4 Then
                 strDialogLoc = CType(4, String)
             Else
                 strDialogLoc = strInput

@@ -191,9 +191,9 @@ Partial Public Class frmMain
         intWhichButton = 0
         If Not IsNothing(RedControl) Then
             ' Width never drops below 10, the same minimum the text box validation enforces. The
-            ' text box is updated first and the control's size is read back from it, so
-            ' txtEditWidth must already hold a whole number.
-            If RedControl.Width > 10 And mvarIsCounting = False Then
+            ' text box is updated first and the control's size is read back from it, so no step
+            ' is taken while txtEditWidth holds no number.
+            If RedControl.Width > 10 And mvarIsCounting = False And IsNumeric(txtEditWidth.Text) Then
                 txtEditWidth.Text = CInt(txtEditWidth.Text) - 1
                 RedControl.Width = CInt(txtEditWidth.Text)
             End If
@@ -211,7 +211,7 @@ Partial Public Class frmMain
     Private Sub btnEditWidthBigger_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditWidthBigger.Click
         intWhichButton = 1
         If Not IsNothing(RedControl) Then
-            If mvarIsCounting = False Then
+            If mvarIsCounting = False And IsNumeric(txtEditWidth.Text) Then
                 txtEditWidth.Text = CInt(txtEditWidth.Text) + 1
                 RedControl.Width = CInt(txtEditWidth.Text)
             End If
@@ -230,7 +230,7 @@ Partial Public Class frmMain
         intWhichButton = 2
         If Not IsNothing(RedControl) Then
             ' Height never drops below 10, matching the validation minimum.
-            If RedControl.Height > 10 And mvarIsCounting = False Then
+            If RedControl.Height > 10 And mvarIsCounting = False And IsNumeric(txtEditHeight.Text) Then
                 txtEditHeight.Text = CInt(txtEditHeight.Text) - 1
                 RedControl.Height = CInt(txtEditHeight.Text)
             End If
@@ -248,7 +248,7 @@ Partial Public Class frmMain
     Private Sub btnEditHeightBigger_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditHeightBigger.Click
         intWhichButton = 3
         If Not IsNothing(RedControl) Then
-            If mvarIsCounting = False Then
+            If mvarIsCounting = False And IsNumeric(txtEditHeight.Text) Then
                 txtEditHeight.Text = CInt(txtEditHeight.Text) + 1
                 RedControl.Height = CInt(txtEditHeight.Text)
             End If
@@ -311,26 +311,26 @@ Partial Public Class frmMain
             End If
             Select Case intWhichButton
                 Case 0 'Width Reduction
-                    If Not IsNothing(RedControl) Then
+                    If Not IsNothing(RedControl) And IsNumeric(txtEditWidth.Text) Then
                         If RedControl.Width > 10 Then
                             txtEditWidth.Text = CInt(txtEditWidth.Text) - 1
                             RedControl.Width = CInt(txtEditWidth.Text)
                         End If
                     End If
                 Case 1 'Width Increase
-                    If Not IsNothing(RedControl) Then
+                    If Not IsNothing(RedControl) And IsNumeric(txtEditWidth.Text) Then
                         txtEditWidth.Text = CInt(txtEditWidth.Text) + 1
                         RedControl.Width = CInt(txtEditWidth.Text)
                     End If
                 Case 2 'Height Reduction
-                    If Not IsNothing(RedControl) Then
+                    If Not IsNothing(RedControl) And IsNumeric(txtEditHeight.Text) Then
                         If RedControl.Height > 10 Then
                             txtEditHeight.Text = CInt(txtEditHeight.Text) - 1
                             RedControl.Height = CInt(txtEditHeight.Text)
                         End If
                     End If
                 Case 3 'Height Increase
-                    If Not IsNothing(RedControl) Then
+                    If Not IsNothing(RedControl) And IsNumeric(txtEditHeight.Text) Then
                         txtEditHeight.Text = CInt(txtEditHeight.Text) + 1
                         RedControl.Height = CInt(txtEditHeight.Text)
                     End If

@@ -94,6 +94,14 @@ Public Class JobTests
             Raise(f.btnEditHeightBigger, "OnMouseUp", Mouse(MouseButtons.Left, 3, 3))
             Assert.InRange(box.Height, 84, 200)
             Assert.False(f.Timer1.Enabled)
+            f.txtEditWidth.Text = "abc"
+            f.btnEditWidthBigger.PerformClick()
+            f.txtEditHeight.Text = ""
+            Dim height = box.Height
+            Raise(f.btnEditHeightSmall, "OnMouseDown", Mouse(MouseButtons.Left, 3, 3))
+            Pump(600)
+            Raise(f.btnEditHeightSmall, "OnMouseUp", Mouse(MouseButtons.Left, 3, 3))
+            Assert.Equal({10, height}, {box.Width, box.Height})
         End Using
     End Sub
 
@@ -297,6 +305,8 @@ Public Class JobTests
             Answer(Sub() f.mnuSelvavoOutput.PerformClick(), Type("2", "OK"))
             Assert.Equal("2", PrivateField(f, "strDialogLoc"))
             Answer(Sub() f.mnuSelvavoOutput.PerformClick(), Type("9", "OK"))
+            Assert.Equal("4", PrivateField(f, "strDialogLoc"))
+            Answer(Sub() f.mnuSelvavoOutput.PerformClick(), Type("abc", "OK"))
             Assert.Equal("4", PrivateField(f, "strDialogLoc"))
         End Using
     End Sub
