@@ -82,7 +82,7 @@ Partial Public Class frmMain
                         strWork = CStr(strWork & (CType(ctl, ComboBox).Items(i) & "##"))
                     Next
                     ' This drops the "##" after the last item.
-                    strWork = strWork.Substring(0, strWork.Length - 2)
+                    If CType(ctl, ComboBox).Items.Count > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)
                     strWork += vbCrLf
                     strWork += CType(ctl, ComboBox).Location.X.ToString + vbCrLf
                     strWork += CType(ctl, ComboBox).Location.Y.ToString + vbCrLf
@@ -93,7 +93,7 @@ Partial Public Class frmMain
                     For i = 0 To CType(ctl, ListBox).Items.Count - 1
                         strWork = CStr(strWork & (CType(ctl, ListBox).Items(i) & "##"))
                     Next
-                    strWork = strWork.Substring(0, strWork.Length - 2)
+                    If CType(ctl, ListBox).Items.Count > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)
                     strWork += vbCrLf
                     strWork += CType(ctl, ListBox).Location.X.ToString + vbCrLf
                     strWork += CType(ctl, ListBox).Location.Y.ToString + vbCrLf
@@ -140,7 +140,7 @@ Partial Public Class frmMain
                     For Each ctlW As Control In CType(ctl, PanelNew).Controls
                         strWork += ctlW.Text + "##"
                     Next
-                    strWork = strWork.Substring(0, strWork.Length - 2)
+                    If cnt > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)
                     strWork += vbCrLf
                     strWork += "*****" + vbCrLf
             End Select

@@ -46,7 +46,7 @@ Partial Public Class frmMain
 
         ' An empty or blank caption falls back to the type name, so the caption used below is
         ' never blank.
-        If Trim(txtCtrlPropText.Text) = "" Then txtCtrlPropText.Text = cboName
+        If txtCtrlPropText.Text.Trim() = "" Then txtCtrlPropText.Text = cboName
 
         Dim StringManip As New StringManipulation
         Dim TextFileInObj As New TextFileIn

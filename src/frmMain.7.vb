@@ -138,9 +138,9 @@ Partial Public Class frmMain
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & "6.00, " 'always 6
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'length
-                    ' The first item is shown as the combo's starting entry, so this line reads
-                    ' Items(0) and needs the combo to hold at least one item.
-                    strDialogDim = strDialogDim & "1, """ & CType(ctl, ComboBox).Items(0).ToString & """" & ", , $$" & ctl.Name.ToString & intIndex.ToString & ", , , " & vbCrLf
+                    ' The first item is shown as the combo's starting entry; a combo with no items
+                    ' starts empty.
+                    strDialogDim = strDialogDim & "1, """ & If(CType(ctl, ComboBox).Items.Count > 0, CType(ctl, ComboBox).Items(0).ToString, "") & """" & ", , $$" & ctl.Name.ToString & intIndex.ToString & ", , , " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "INT intCombo" & intIndex & vbCrLf

@@ -210,7 +210,7 @@ Partial Public Class frmMain
         End If
 
         'Extra secuity to make sure the NotePad field (content) is not empty
-        If Trim(txtEditText.Text) = "" Then
+        If txtEditText.Text.Trim() = "" Then
             ' A blank text field falls back to the control's Name, so the line count below is at
             ' least one.
             txtEditText.Text = RedControl.Name.ToString

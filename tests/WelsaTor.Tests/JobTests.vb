@@ -40,7 +40,8 @@ Public Class JobTests
             Assert.Equal("TextBoxDouble", Add(f, "Double", "1.5", "50").GetType.Name)
             Assert.Equal("42", Add(f, "Integer", "42", "50").Text)
             Assert.Equal("abc", Add(f, "String", "abc", "50").Text)
-            Assert.Equal(10, f.Panel3.Controls.Count)
+            Assert.Equal({"Combo"}, DirectCast(Add(f, "Combo", vbLf, "90"), ComboBox).Items.Cast(Of String))
+            Assert.Equal(11, f.Panel3.Controls.Count)
         End Using
     End Sub
 
@@ -75,6 +76,11 @@ Public Class JobTests
             f.btnEdit.PerformClick()
             Assert.Equal({"One", "Two", "Three"}, radio.Controls.Cast(Of RadioButton).Select(Function(r) r.Text))
             Assert.Equal(49, radio.Height)
+            Dim cbo = DirectCast(Add(f, "Combo", "A" & vbLf & "B", "90"), ComboBox)
+            SelectControl(cbo)
+            f.txtEditText.Text = vbLf
+            f.btnEdit.PerformClick()
+            Assert.Equal({"ComboBox"}, cbo.Items.Cast(Of String))
         End Using
     End Sub
 
@@ -218,6 +224,14 @@ Public Class JobTests
             Answer(Sub() f.btnSaveLayout.PerformClick(), FileName(path, "Save"))
             Dim expected = String.Join(vbCrLf, f.Panel1.Width, f.Panel1.Height, "*****", f.Splitter1.SplitPosition, f.Splitter2.SplitPosition, "*****", "Title", "*****", "Button", "Go", "30", "40", "70")
             Assert.Equal(expected, IO.File.ReadAllText(path))
+            Dim lst = Add(f, "List", "X" & vbLf & "Y", "80", "60")
+            lst.Location = New Point(20, 50)
+            SelectControl(lst)
+            f.txtEditText.Text = vbLf & vbLf
+            f.btnEdit.PerformClick()
+            path = TempFile(".lay")
+            Answer(Sub() f.btnSaveLayout.PerformClick(), FileName(path, "Save"))
+            Assert.Contains(String.Join(vbCrLf, "*****", "ListBox", "ListBox", "20", "50", "80", "60", "*****"), IO.File.ReadAllText(path))
         End Using
     End Sub
 
