@@ -152,6 +152,7 @@ Partial Public Class frmMain
                             Dim g As Graphics = Me.CreateGraphics
                             Dim stringsize As SizeF
                             stringsize = g.MeasureString(strFaceLine(1).ToString, Panel3.Font)
+                            g.Dispose()
                             ' The extra 20 pixels leave room for the check glyph beside the
                             ' measured text, so a caption 60 pixels wide gives a box 80 wide.
                             chkBox(iCheckBox).Width = CType(stringsize.Width + 20, Integer)
@@ -270,6 +271,7 @@ Partial Public Class frmMain
                                 Dim g As Graphics = Me.CreateGraphics
                                 Dim stringsize As SizeF
                                 stringsize = g.MeasureString(arrString(j), Panel3.Font)
+                                g.Dispose()
                                 rdoRadio(iRadioButton).Width = CType(stringsize.Width + 20, Integer)
                                 rdoRadio(iRadioButton).Name = "RadioButton"
                                 ' Disabled, so the buttons cannot be checked on the design panel,

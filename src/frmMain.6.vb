@@ -127,6 +127,7 @@ Partial Public Class frmMain
 
                 Dim grCheckBox As Graphics = Me.CreateGraphics
                 Dim sizChkBox As SizeF = grCheckBox.MeasureString(txtCtrlPropText.Text, Panel3.Font)
+                grCheckBox.Dispose()
                 ' The width is the measured text width plus 20 pixels; text measuring 60.4 gives
                 ' 80.
                 chkBox(iCheckBox).Width = CInt(sizChkBox.Width + 20)
@@ -260,6 +261,7 @@ Partial Public Class frmMain
                     intY = CInt(intY + 16.25)
                     intPanel(iPanelNew).Controls.Add(rdoRadio(iRadioButton))
                 Next
+                grPanelNew.Dispose()
 #End Region
 
 #End Region

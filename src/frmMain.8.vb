@@ -83,16 +83,16 @@ Partial Public Class frmMain
         'Set focus to i.e. prevent the automatic opening of the property to the red control
         btnLockAll.Focus()
 
+        'If Controls where placed inside the groupbox
+        'and the user locks it all then the controls
+        'will be sent to back (not visible)
+        ControlSendToBack()
+
         'Set Enabled to False on all controls on Panel3
         For Each cntrlControl In Panel3.Controls
             ' Every control is disabled, including any that are hidden.
             cntrlControl.Enabled = False
         Next
-
-        'If Controls where placed inside the groupbox
-        'and the user locks it all then the controls
-        'will be sent to back (not visible)
-        ControlSendToBack()
 
         SetRightClickMenu()
 
@@ -136,8 +136,7 @@ Partial Public Class frmMain
         'Declarations
         Dim cntrlControl As Control
 
-        ' Only enabled controls are reordered. After btnLockAll nothing on Panel3 is enabled, so
-        ' this pass changes nothing there.
+        ' Only enabled controls are reordered, so btnLockAll calls this before it disables them.
         For Each cntrlControl In Panel3.Controls
             If cntrlControl.Enabled Then
                 If cntrlControl.Name = "GroupBox" Then
@@ -274,6 +273,7 @@ Partial Public Class frmMain
 
                     objGraphics = Me.CreateGraphics
                     objStringSize = objGraphics.MeasureString(txtEditText.Text, Panel3.Font)
+                    objGraphics.Dispose()
 
                     ' The extra 20 pixels leave room for the check mark. For example, text
                     ' measuring 60 wide gives a width of 80.
@@ -391,6 +391,7 @@ Partial Public Class frmMain
                         CType(CurrentObject, PanelNew).Controls.Add(rdoRadio(iRadioButton))
 
                     Next
+                    objGraphics2.Dispose()
 
                 Case "TextBoxDouble"
 
