@@ -7,10 +7,6 @@ Imports System.Resources
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Dim Private Declarations "
-
-#End Region
-
 #Region " Mouse Events "
 
     Private Sub Panel3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel3.MouseMove

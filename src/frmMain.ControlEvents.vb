@@ -24,10 +24,6 @@ Imports System.ServiceProcess
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' Creates the settings file with default values when it does not exist. It then reads the file
     ''' in either case, so the menu states always come from the file.

@@ -10,8 +10,4 @@ Imports System.ServiceProcess
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 End Class

@@ -9,10 +9,6 @@ Imports System.Windows.Forms
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 #Region " File  Commands IO "
 
 
@@ -401,10 +397,6 @@ Partial Public Class frmMain
             End If
         End If
     End Sub
-
-#End Region
-
-#Region " Loose Subroutines. "
 
 #End Region
 

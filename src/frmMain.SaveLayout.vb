@@ -12,10 +12,6 @@ Imports System.ComponentModel
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' Both the menu item and the button save the layout. The file starts with the panel width and
     ''' height, the two divider positions and the title, with "*****" lines between, and then one
