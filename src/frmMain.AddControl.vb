@@ -18,7 +18,7 @@ Partial Public Class frmMain
         If mnuCursorLocation.Checked Then mnuCurLoc.Text = "Cursor Location: X = " + XLoc.ToString + ", Y = " + (YLoc - 18).ToString
         If mnuControlLocationCheck.Checked Then mnuControlLocation.Text = ""
         ' AndAlso keeps Width and Height from being read when RedControl is Nothing.
-        If (mnuDyanmicMove.Checked) AndAlso (Not IsNothing(RedControl())) Then
+        If (mnuOptionsDynamicMove.Checked) AndAlso (Not IsNothing(RedControl())) Then
             GetPanel3WidthHeight()
             ' The control moves only when it stays wholly inside Panel3, with its top-left corner
             ' following the cursor.
@@ -92,7 +92,7 @@ Partial Public Class frmMain
                 AddHandler Me.grpBox(iGroupBox).MouseMove, AddressOf Me.MouseMoveHandler
                 ' Every added field shares the same three handlers, so the handlers must work out
                 ' the field from sender.
-                AddHandler Me.grpBox(iGroupBox).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.grpBox(iGroupBox).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New Button Build and Add Preperation"
@@ -111,7 +111,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(btnButton(iButton))
                 AddHandler Me.btnButton(iButton).Click, AddressOf Me.ClickHandler
                 AddHandler Me.btnButton(iButton).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.btnButton(iButton).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.btnButton(iButton).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New Check Build and Add Preperation"
@@ -136,7 +136,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(chkBox(iCheckBox))
                 AddHandler Me.chkBox(iCheckBox).Click, AddressOf Me.ClickHandler
                 AddHandler Me.chkBox(iCheckBox).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.chkBox(iCheckBox).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.chkBox(iCheckBox).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New Combo Build and Add Preperation"
@@ -158,7 +158,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(cboBox(iComboBox))
                 AddHandler Me.cboBox(iComboBox).Click, AddressOf Me.ClickHandler
                 AddHandler Me.cboBox(iComboBox).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.cboBox(iComboBox).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.cboBox(iComboBox).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New List Build and Add Preperation"
@@ -181,7 +181,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(lstBox(iListBox))
                 AddHandler Me.lstBox(iListBox).Click, AddressOf Me.ClickHandler
                 AddHandler Me.lstBox(iListBox).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.lstBox(iListBox).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.lstBox(iListBox).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New Label Build and Add Preperation"
@@ -198,7 +198,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(lblLabel(iLabel))
                 AddHandler Me.lblLabel(iLabel).Click, AddressOf Me.ClickHandler
                 AddHandler Me.lblLabel(iLabel).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.lblLabel(iLabel).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.lblLabel(iLabel).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New Radio Button Build and Add Preperation"
@@ -220,23 +220,23 @@ Partial Public Class frmMain
                 End If
 
                 iPanelNew += 1
-                intPanel(iPanelNew) = New PanelNew
+                pnlPanel(iPanelNew) = New PanelNew
                 Dim grPanelNew As Graphics = Me.CreateGraphics
                 Dim sizRadioBtn As SizeF = grPanelNew.MeasureString(strLongestText, Panel3.Font)
-                intPanel(iPanelNew).Width = CInt(sizRadioBtn.Width + 20)
+                pnlPanel(iPanelNew).Width = CInt(sizRadioBtn.Width + 20)
                 ' Height follows the line count; for example, 4 lines give CInt(4 * 16.25) = 65
                 ' pixels.
-                intPanel(iPanelNew).Height = CInt(NumberOfLines * 16.25)
-                intPanel(iPanelNew).BringToFront()
-                intPanel(iPanelNew).Name = "PanelNew"
-                intPanel(iPanelNew).Location = New Point(GetX(intPanel(iPanelNew).Width \ 2), _
-                                                        (GetY(intPanel(iPanelNew).Height \ 2)))
-                Panel3.Controls.Add(intPanel(iPanelNew))
+                pnlPanel(iPanelNew).Height = CInt(NumberOfLines * 16.25)
+                pnlPanel(iPanelNew).BringToFront()
+                pnlPanel(iPanelNew).Name = "PanelNew"
+                pnlPanel(iPanelNew).Location = New Point(GetX(pnlPanel(iPanelNew).Width \ 2), _
+                                                        (GetY(pnlPanel(iPanelNew).Height \ 2)))
+                Panel3.Controls.Add(pnlPanel(iPanelNew))
                 ' Only the panel gets the click and mouse handlers. The radio buttons inside it
                 ' get none, so the group is picked and moved as one.
-                AddHandler Me.intPanel(iPanelNew).Click, AddressOf Me.ClickHandler
-                AddHandler Me.intPanel(iPanelNew).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.intPanel(iPanelNew).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.pnlPanel(iPanelNew).Click, AddressOf Me.ClickHandler
+                AddHandler Me.pnlPanel(iPanelNew).MouseMove, AddressOf Me.MouseMoveHandler
+                AddHandler Me.pnlPanel(iPanelNew).MouseDown, AddressOf Me.MouseDownHandler
 
 #Region "Build Individual radio buttons per string as set into PanelNew"
                 Dim intX As Integer = 0
@@ -255,7 +255,7 @@ Partial Public Class frmMain
                     ' therefore sit 16 pixels apart, while the panel grows by 16.25 pixels per
                     ' line.
                     intY = CInt(intY + 16.25)
-                    intPanel(iPanelNew).Controls.Add(rdoRadio(iRadioButton))
+                    pnlPanel(iPanelNew).Controls.Add(rdoRadio(iRadioButton))
                 Next
                 grPanelNew.Dispose()
 #End Region
@@ -285,7 +285,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(txtDouble(iTextBoxDouble))
                 AddHandler Me.txtDouble(iTextBoxDouble).Click, AddressOf Me.ClickHandler
                 AddHandler Me.txtDouble(iTextBoxDouble).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.txtDouble(iTextBoxDouble).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.txtDouble(iTextBoxDouble).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
             Case "Integer"
@@ -316,7 +316,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(txtInteger(iTextBoxInteger))
                 AddHandler Me.txtInteger(iTextBoxInteger).Click, AddressOf Me.ClickHandler
                 AddHandler Me.txtInteger(iTextBoxInteger).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.txtInteger(iTextBoxInteger).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.txtInteger(iTextBoxInteger).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
 #Region "New TextBoxString Build and Add Preperation"
@@ -333,7 +333,7 @@ Partial Public Class frmMain
                 Panel3.Controls.Add(txtString(iTextBoxString))
                 AddHandler Me.txtString(iTextBoxString).Click, AddressOf Me.ClickHandler
                 AddHandler Me.txtString(iTextBoxString).MouseMove, AddressOf Me.MouseMoveHandler
-                AddHandler Me.txtString(iTextBoxString).MouseDown, AddressOf Me.MouseMoveDown
+                AddHandler Me.txtString(iTextBoxString).MouseDown, AddressOf Me.MouseDownHandler
 #End Region
 
             ' An unknown type adds nothing but still runs ControlSendToBack before leaving.

@@ -73,7 +73,7 @@ Partial Public Class frmMain
         Panel1.Width = Me.Width - (tbControl.Width + 40)
         Panel1.Height = Me.Height - 60
 
-        ' The order of these items must match TxtCtrlPropTextMultiline. SelectedIndex 0 to 9 picks
+        ' The order of these items must match SetNewControlDefaults. SelectedIndex 0 to 9 picks
         ' the Case with the same number there, so any item inserted or moved here must be moved in
         ' those cases too.
         cboCtrlPropName.Items.Add("Box")
@@ -87,7 +87,7 @@ Partial Public Class frmMain
         cboCtrlPropName.Items.Add("Integer")
         cboCtrlPropName.Items.Add("String")
 
-        ' SetRightClickMenu is also called on every right press in MouseMoveDown.
+        ' SetRightClickMenu is also called on every right press in MouseDownHandler.
         Call GetRegistry()
         Call SetRightClickMenu()
     End Sub
@@ -97,7 +97,7 @@ Partial Public Class frmMain
     ''' ClickHandler sees the flag for the current click. Buttons other than left and right leave
     ''' the previous value in place.
     ''' </summary>
-    Public Sub MouseMoveDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Public Sub MouseDownHandler(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         With e
             Select Case .Button
                 Case Windows.Forms.MouseButtons.Left
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         Dim strTempMsg As String
         Dim strMsgText As String
 
-        If tipToolTipToggle.Checked = False Then Exit Sub
+        If mnuToolTipToggle.Checked = False Then Exit Sub
 
         strTempMsg = "In order to drop the new control here, you must" & vbNewLine
         strTempMsg += "select this control first and LOCK it"
@@ -414,7 +414,7 @@ Partial Public Class frmMain
     ''' boxes and only disables them. An index outside 0 to 9, such as -1 after the selection is
     ''' cleared, matches no case, but the text is still selected and focused.
     ''' </summary>
-    Private Sub TxtCtrlPropTextMultiline(ByVal intNumber As Short)
+    Private Sub SetNewControlDefaults(ByVal intNumber As Short)
         Select Case intNumber
             Case 0
                 txtCtrlPropText.Multiline = False
@@ -507,7 +507,7 @@ Partial Public Class frmMain
 
     Private Sub cboCtrlPropName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCtrlPropName.SelectedIndexChanged
         ' SelectedIndex is -1 when nothing is selected, and it is passed on unchanged.
-        Call TxtCtrlPropTextMultiline(CShort(cboCtrlPropName.SelectedIndex))
+        Call SetNewControlDefaults(CShort(cboCtrlPropName.SelectedIndex))
     End Sub
 
 End Class

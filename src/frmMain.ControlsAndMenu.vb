@@ -216,9 +216,9 @@ Partial Public Class frmMain
         End If
 
         'Local declarations
-        Dim intLongest As Integer
-        ' txtStr is declared with upper bound intLongest, so it has intLongest + 1 slots. Only 0
-        ' to intLongest - 1 are filled, and the last slot stays Nothing.
+        Dim intNumberOfLines As Integer
+        ' txtStr is declared with upper bound intNumberOfLines, so it has intNumberOfLines + 1
+        ' slots. Only 0 to intNumberOfLines - 1 are filled, and the last slot stays Nothing.
         Dim intTheLongest As Integer
         Dim i As Integer
         Dim clsString As StringManipulation
@@ -241,13 +241,13 @@ Partial Public Class frmMain
         clsTxtTrim = New TextFileIn
 
         'Get the amount of lines
-        intLongest = clsString.GetAmountOfLines(clsTxtTrim.TrimEndChr10(txtEditText.Text))
+        intNumberOfLines = clsString.GetAmountOfLines(clsTxtTrim.TrimEndChr10(txtEditText.Text))
 
         'Transform the text to a array
-        Dim txtStr(intLongest) As String
+        Dim txtStr(intNumberOfLines) As String
 
 
-        For i = 0 To intLongest - 1
+        For i = 0 To intNumberOfLines - 1
             ' The text is split again on every pass, and only line i of the result is kept.
             txtStr(i) = clsString.GetTextAsStringArray(txtEditText.Text)(i)
         Next
@@ -287,8 +287,8 @@ Partial Public Class frmMain
                     ' non-empty lines only.
                     CType(CurrentObject, ComboBox).Items.Clear()
 
-                    ' UBound(txtStr) - 1 equals intLongest - 1, so the unfilled last slot is never
-                    ' read.
+                    ' UBound(txtStr) - 1 equals intNumberOfLines - 1, so the unfilled last slot is
+                    ' never read.
                     For i = 0 To UBound(txtStr) - 1
                         If Len(txtStr(i)) > 0 Then
                             CType(CurrentObject, ComboBox).Items.Add(txtStr(i))
@@ -356,13 +356,13 @@ Partial Public Class frmMain
                     'Size of the Panel(PanelNew)
                     CType(CurrentObject, PanelNew).Width = objStringSize2.Width + 20
                     ' The height allows 16.25 per line. For example, 4 lines give a height of 65.
-                    CType(CurrentObject, PanelNew).Height = (intLongest * 16.25)
+                    CType(CurrentObject, PanelNew).Height = (intNumberOfLines * 16.25)
 
                     lngXPos = 0
                     lngYPos = 0
 
                     'Create all the radio buttons
-                    For i = 0 To intLongest - 1
+                    For i = 0 To intNumberOfLines - 1
 
                         ' iRadioButton keeps counting across every edit and is never reset here.
                         ' Each new button takes the next slot in rdoRadio, so the array must be
@@ -737,8 +737,8 @@ Partial Public Class frmMain
     Private Sub mnuAboutAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAboutAbout.Click
 
         'Show the About window
-        Dim frmXX As New frmAbout
-        frmXX.ShowDialog()
+        Dim aboutForm As New frmAbout
+        aboutForm.ShowDialog()
 
 
     End Sub

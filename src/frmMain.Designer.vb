@@ -29,8 +29,8 @@ Partial Public Class frmMain
         Me.MenuItem4 = New System.Windows.Forms.MenuItem
         Me.mnuFileExit = New System.Windows.Forms.MenuItem
         Me.mnuOptions = New System.Windows.Forms.MenuItem
-        Me.mnuDyanmicMove = New System.Windows.Forms.MenuItem
-        Me.tipToolTipToggle = New System.Windows.Forms.MenuItem
+        Me.mnuOptionsDynamicMove = New System.Windows.Forms.MenuItem
+        Me.mnuToolTipToggle = New System.Windows.Forms.MenuItem
         Me.mnuSettings = New System.Windows.Forms.MenuItem
         Me.mnuDefault = New System.Windows.Forms.MenuItem
         Me.mnuCursorLocation = New System.Windows.Forms.MenuItem
@@ -263,18 +263,18 @@ Partial Public Class frmMain
         'mnuOptions
         '
         Me.mnuOptions.Index = 1
-        Me.mnuOptions.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDyanmicMove, Me.tipToolTipToggle})
+        Me.mnuOptions.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOptionsDynamicMove, Me.mnuToolTipToggle})
         Me.mnuOptions.Text = "&Options"
         '
-        'mnuDyanmicMove
+        'mnuOptionsDynamicMove
         '
-        Me.mnuDyanmicMove.Index = 0
-        Me.mnuDyanmicMove.Text = "Dynamic Move"
+        Me.mnuOptionsDynamicMove.Index = 0
+        Me.mnuOptionsDynamicMove.Text = "Dynamic Move"
         '
-        'tipToolTipToggle
+        'mnuToolTipToggle
         '
-        Me.tipToolTipToggle.Index = 1
-        Me.tipToolTipToggle.Text = "ToolTip Toogle"
+        Me.mnuToolTipToggle.Index = 1
+        Me.mnuToolTipToggle.Text = "ToolTip Toogle"
         '
         'mnuSettings
         '

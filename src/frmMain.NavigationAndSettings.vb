@@ -36,15 +36,15 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Right Menu"
-    Private Sub MenuPanel3Right_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDynamicMove.Click
+    Private Sub mnuDynamicMove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDynamicMove.Click
         ' The menu text always names the action the next click will take, so it is the opposite of
         ' the current state.
-        If mnuDyanmicMove.Checked = True Then
-            mnuDyanmicMove.Checked = False
+        If mnuOptionsDynamicMove.Checked = True Then
+            mnuOptionsDynamicMove.Checked = False
             mnuDynamicMove.Text = "Dynamic Move On"
             blnDynamicMove = False
         Else
-            mnuDyanmicMove.Checked = True
+            mnuOptionsDynamicMove.Checked = True
             mnuDynamicMove.Text = "Dynamic Move Off"
             blnDynamicMove = True
         End If
@@ -61,11 +61,11 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Dynamic Move"
-    Private Sub mnuDyanmicMove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDyanmicMove.Click
+    Private Sub mnuOptionsDynamicMove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOptionsDynamicMove.Click
         ' Checked, menu text and blnDynamicMove are kept in step, the same way GetRegistry does at
         ' startup.
-        mnuDyanmicMove.Checked = Not mnuDyanmicMove.Checked
-        If mnuDyanmicMove.Checked = True Then
+        mnuOptionsDynamicMove.Checked = Not mnuOptionsDynamicMove.Checked
+        If mnuOptionsDynamicMove.Checked = True Then
             mnuDynamicMove.Text = "Dynamic Move Off"
             blnDynamicMove = True
         Else
@@ -76,9 +76,9 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Tool Tip toggle"
-    Private Sub tipToolTipToggle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipToolTipToggle.Click
-        tipToolTipToggle.Checked = Not tipToolTipToggle.Checked
-        If tipToolTipToggle.Checked = True Then
+    Private Sub mnuToolTipToggle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuToolTipToggle.Click
+        mnuToolTipToggle.Checked = Not mnuToolTipToggle.Checked
+        If mnuToolTipToggle.Checked = True Then
             ToolTipNewControl.Active = True
         Else
             ToolTipNewControl.Active = False
@@ -149,13 +149,13 @@ Partial Public Class frmMain
         Me.Width = CInt(GetSetting("WelsaTor", "Form", "Width", "750"))
         Me.Height = CInt(GetSetting("WelsaTor", "Form", "Height", "600"))
         ' An index outside the combo's item range throws here. The index must be set before
-        ' TxtCtrlPropTextMultiline, which reads it.
+        ' SetNewControlDefaults, which reads it.
         cboCtrlPropName.SelectedIndex = CInt(GetSetting("WelsaTor", "Settings", "ComboItem", "0"))
-        TxtCtrlPropTextMultiline(cboCtrlPropName.SelectedIndex)
+        SetNewControlDefaults(cboCtrlPropName.SelectedIndex)
         ' SaveSetting stores Booleans as "True" or "False" text, which CBool converts back.
-        mnuDyanmicMove.Checked = CBool(GetSetting("WelsaTor", "Settings", "Dynamic", (True).ToString))
-        tipToolTipToggle.Checked = CBool(GetSetting("WelsaTor", "Settings", "ToolTip", (True).ToString))
-        If mnuDyanmicMove.Checked = True Then
+        mnuOptionsDynamicMove.Checked = CBool(GetSetting("WelsaTor", "Settings", "Dynamic", (True).ToString))
+        mnuToolTipToggle.Checked = CBool(GetSetting("WelsaTor", "Settings", "ToolTip", (True).ToString))
+        If mnuOptionsDynamicMove.Checked = True Then
             mnuDynamicMove.Text = "Dynamic Move Off"
             blnDynamicMove = True
         Else
@@ -177,8 +177,8 @@ Partial Public Class frmMain
         SaveSetting("WelsaTor", "Form", "Width", Me.Width)
         SaveSetting("WelsaTor", "Form", "Height", Me.Height)
         SaveSetting("WelsaTor", "Settings", "ComboItem", cboCtrlPropName.SelectedIndex)
-        SaveSetting("WelsaTor", "Settings", "Dynamic", mnuDyanmicMove.Checked)
-        SaveSetting("WelsaTor", "Settings", "ToolTip", tipToolTipToggle.Checked)
+        SaveSetting("WelsaTor", "Settings", "Dynamic", mnuOptionsDynamicMove.Checked)
+        SaveSetting("WelsaTor", "Settings", "ToolTip", mnuToolTipToggle.Checked)
         SaveSetting("WelsaTor", "Output", "Location", strDialogLoc)
         SaveSetting("WelsaTor", "Settings", "CursorLocation", mnuCursorLocation.Checked)
         SaveSetting("WelsaTor", "Settings", "ControlLocation", mnuControlLocationCheck.Checked)
@@ -538,21 +538,21 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub btnUnlockOne_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUnlockOne.Click, mnuUnlockSglControl.Click
         Dim intAnswer As DialogResult
-        Dim objCntroli As Control
+        Dim objControl As Control
         Dim mvarOrigColor As System.Drawing.Color
         mvarOrigColor = Me.BackColor
-        For Each objCntroli In Panel3.Controls
-            If objCntroli.Enabled = False Then
-                objCntroli.BackColor = Color.Blue
+        For Each objControl In Panel3.Controls
+            If objControl.Enabled = False Then
+                objControl.BackColor = Color.Blue
                 intAnswer = MessageBox.Show("Is the blue Control the one you want to unlock?" & vbCrLf & "(Keep in mind the blue Control could be behind" & vbCrLf & "this Message Box)", "Unlock Control", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
                 If intAnswer = DialogResult.Yes Then
-                    objCntroli.Enabled = True
-                    objCntroli.BackColor = mvarOrigColor
+                    objControl.Enabled = True
+                    objControl.BackColor = mvarOrigColor
                     Exit For
                 ElseIf intAnswer = DialogResult.No Then
-                    objCntroli.BackColor = mvarOrigColor
+                    objControl.BackColor = mvarOrigColor
                 Else 'intAnswer=DialogResult.Cancel
-                    objCntroli.BackColor = mvarOrigColor
+                    objControl.BackColor = mvarOrigColor
                     Exit Sub
                 End If
             End If
@@ -585,14 +585,14 @@ Partial Public Class frmMain
     ''' matches.
     ''' </summary>
     Private Sub DeSelectRedControl()
-        Dim objCntroli As Control
+        Dim objControl As Control
         Dim mvarOrigColor As System.Drawing.Color
         mvarOrigColor = Me.BackColor
         Dim varColor As System.Drawing.Color
-        For Each objCntroli In Panel3.Controls
-            varColor = objCntroli.BackColor
+        For Each objControl In Panel3.Controls
+            varColor = objControl.BackColor
             If varColor.Equals(Color.Red) Then
-                objCntroli.BackColor = mvarOrigColor
+                objControl.BackColor = mvarOrigColor
                 Exit For
             End If
         Next
@@ -679,9 +679,9 @@ Partial Public Class frmMain
     ''' If no disabled control is found, the function returns the Boolean default, False.
     ''' </summary>
     Private Function ControlDisabled() As Boolean
-        Dim objCntrol As Control
-        For Each objCntrol In Panel3.Controls
-            If objCntrol.Enabled = False Then
+        Dim objControl As Control
+        For Each objControl In Panel3.Controls
+            If objControl.Enabled = False Then
                 Return True
             End If
         Next

@@ -121,7 +121,7 @@ Partial Public Class frmMain
                             ' controls apart by Name and Tag.
                             AddHandler grpBox(iGroupBox).Click, AddressOf ClickHandler
                             AddHandler grpBox(iGroupBox).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler grpBox(iGroupBox).MouseDown, AddressOf MouseMoveDown
+                            AddHandler grpBox(iGroupBox).MouseDown, AddressOf MouseDownHandler
 
                         Case "Button"
                             iButton = iButton + 1
@@ -137,7 +137,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(btnButton(iButton))
                             AddHandler btnButton(iButton).Click, AddressOf ClickHandler
                             AddHandler btnButton(iButton).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler btnButton(iButton).MouseDown, AddressOf MouseMoveDown
+                            AddHandler btnButton(iButton).MouseDown, AddressOf MouseDownHandler
 
                         Case "CheckBox"
                             iCheckBox = iCheckBox + 1
@@ -158,7 +158,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(chkBox(iCheckBox))
                             AddHandler chkBox(iCheckBox).Click, AddressOf ClickHandler
                             AddHandler chkBox(iCheckBox).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler chkBox(iCheckBox).MouseDown, AddressOf MouseMoveDown
+                            AddHandler chkBox(iCheckBox).MouseDown, AddressOf MouseDownHandler
 
                         Case "ComboBox"
                             iComboBox = iComboBox + 1
@@ -184,7 +184,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(cboBox(iComboBox))
                             AddHandler cboBox(iComboBox).Click, AddressOf ClickHandler
                             AddHandler cboBox(iComboBox).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler cboBox(iComboBox).MouseDown, AddressOf MouseMoveDown
+                            AddHandler cboBox(iComboBox).MouseDown, AddressOf MouseDownHandler
 
                         Case "ListBox"
                             iListBox = iListBox + 1
@@ -211,7 +211,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(lstBox(iListBox))
                             AddHandler lstBox(iListBox).Click, AddressOf ClickHandler
                             AddHandler lstBox(iListBox).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler lstBox(iListBox).MouseDown, AddressOf MouseMoveDown
+                            AddHandler lstBox(iListBox).MouseDown, AddressOf MouseDownHandler
 
                         Case "Label"
                             iLabel = iLabel + 1
@@ -225,7 +225,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(lblLabel(iLabel))
                             AddHandler lblLabel(iLabel).Click, AddressOf ClickHandler
                             AddHandler lblLabel(iLabel).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler lblLabel(iLabel).MouseDown, AddressOf MouseMoveDown
+                            AddHandler lblLabel(iLabel).MouseDown, AddressOf MouseDownHandler
 
                         ' Unlike the other kinds, this record has no text field. Fields 1 and 2
                         ' are the location, 3 and 4 the size, and 5 the "##"-separated radio
@@ -245,16 +245,16 @@ Partial Public Class frmMain
                             Next
                             ' Memorize the object by creating a new one in an array.
                             iPanelNew = iPanelNew + 1
-                            intPanel(iPanelNew) = New PanelNew
-                            intPanel(iPanelNew).Location = New Point(CType(strFaceLine(1), Integer), CType(strFaceLine(2), Integer))
-                            intPanel(iPanelNew).Width = CType(strFaceLine(3), Integer)
-                            intPanel(iPanelNew).Height = CType(strFaceLine(4), Integer)
-                            intPanel(iPanelNew).BringToFront()
-                            intPanel(iPanelNew).Name = "PanelNew"
-                            Panel3.Controls.Add(intPanel(iPanelNew))
-                            AddHandler intPanel(iPanelNew).Click, AddressOf ClickHandler
-                            AddHandler intPanel(iPanelNew).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler intPanel(iPanelNew).MouseDown, AddressOf MouseMoveDown
+                            pnlPanel(iPanelNew) = New PanelNew
+                            pnlPanel(iPanelNew).Location = New Point(CType(strFaceLine(1), Integer), CType(strFaceLine(2), Integer))
+                            pnlPanel(iPanelNew).Width = CType(strFaceLine(3), Integer)
+                            pnlPanel(iPanelNew).Height = CType(strFaceLine(4), Integer)
+                            pnlPanel(iPanelNew).BringToFront()
+                            pnlPanel(iPanelNew).Name = "PanelNew"
+                            Panel3.Controls.Add(pnlPanel(iPanelNew))
+                            AddHandler pnlPanel(iPanelNew).Click, AddressOf ClickHandler
+                            AddHandler pnlPanel(iPanelNew).MouseMove, AddressOf MouseMoveHandler
+                            AddHandler pnlPanel(iPanelNew).MouseDown, AddressOf MouseDownHandler
                             Dim intX As Integer = 0
                             Dim intY As Integer = 0
                             For j = 0 To UBound(arrString)
@@ -277,7 +277,7 @@ Partial Public Class frmMain
                                 ' CType rounds 16.25 to 16 each time, so the buttons sit at y = 0,
                                 ' 16, 32, 48 and the fraction never accumulates.
                                 intY = CType(intY + 16.25, Integer)
-                                intPanel(iPanelNew).Controls.Add(rdoRadio(iRadioButton))
+                                pnlPanel(iPanelNew).Controls.Add(rdoRadio(iRadioButton))
                             Next
 
                         Case "TextBoxDouble"
@@ -292,7 +292,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(txtDouble(iTextBoxDouble))
                             AddHandler txtDouble(iTextBoxDouble).Click, AddressOf ClickHandler
                             AddHandler txtDouble(iTextBoxDouble).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler txtDouble(iTextBoxDouble).MouseDown, AddressOf MouseMoveDown
+                            AddHandler txtDouble(iTextBoxDouble).MouseDown, AddressOf MouseDownHandler
 
                         Case "TextBoxInteger"
                             iTextBoxInteger = iTextBoxInteger + 1
@@ -307,7 +307,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(txtInteger(iTextBoxInteger))
                             AddHandler txtInteger(iTextBoxInteger).Click, AddressOf ClickHandler
                             AddHandler txtInteger(iTextBoxInteger).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler txtInteger(iTextBoxInteger).MouseDown, AddressOf MouseMoveDown
+                            AddHandler txtInteger(iTextBoxInteger).MouseDown, AddressOf MouseDownHandler
 
                         Case "TextBoxString"
                             iTextBoxString = iTextBoxString + 1
@@ -321,7 +321,7 @@ Partial Public Class frmMain
                             Panel3.Controls.Add(txtString(iTextBoxString))
                             AddHandler txtString(iTextBoxString).Click, AddressOf ClickHandler
                             AddHandler txtString(iTextBoxString).MouseMove, AddressOf MouseMoveHandler
-                            AddHandler txtString(iTextBoxString).MouseDown, AddressOf MouseMoveDown
+                            AddHandler txtString(iTextBoxString).MouseDown, AddressOf MouseDownHandler
 
                     End Select
 

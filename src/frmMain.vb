@@ -22,7 +22,7 @@ Partial Public Class frmMain
     ''' This is the last array/count pair; any new control type needs its own pair here so its
     ''' instances can be tracked the same way.
     ''' </summary>
-    Dim intPanel(1000) As PanelNew : Dim iPanelNew As Integer = -1      'in the form for dynamically created PanelNew object array for clean up purpose
+    Dim pnlPanel(1000) As PanelNew : Dim iPanelNew As Integer = -1      'in the form for dynamically created PanelNew object array for clean up purpose
 
     Dim XLoc As Integer
     Dim YLoc As Integer
@@ -141,8 +141,8 @@ Partial Public Class frmMain
     Friend WithEvents btnUnlockOne As System.Windows.Forms.Button
     Friend WithEvents lblCtrlName As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents mnuDyanmicMove As System.Windows.Forms.MenuItem
-    Friend WithEvents tipToolTipToggle As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuOptionsDynamicMove As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuToolTipToggle As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDefault As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDeSelect As System.Windows.Forms.MenuItem
     Friend WithEvents mnuUnlockSglControl As System.Windows.Forms.MenuItem

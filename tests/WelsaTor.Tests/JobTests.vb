@@ -123,7 +123,7 @@ Public Class JobTests
             f.btnL.PerformClick()
             f.btnU.PerformClick()
             Assert.Equal(start, btn.Location)
-            Assert.True(f.mnuDyanmicMove.Checked)
+            Assert.True(f.mnuOptionsDynamicMove.Checked)
             Raise(f.Panel3, "OnMouseMove", Mouse(MouseButtons.None, 50, 60))
             Assert.Equal(New Point(50, 60), btn.Location)
             Raise(f.Panel3, "OnMouseDown", Mouse(MouseButtons.Left, 50, 60))
@@ -291,15 +291,15 @@ Public Class JobTests
     <Fact>
     Public Sub J16_OptionsToggleAndTheLockHintShowsOnHover()
         Using f = Start()
-            f.mnuDyanmicMove.PerformClick()
-            Assert.False(f.mnuDyanmicMove.Checked)
+            f.mnuOptionsDynamicMove.PerformClick()
+            Assert.False(f.mnuOptionsDynamicMove.Checked)
             Assert.Equal("Dynamic Move On", f.mnuDynamicMove.Text)
             Dim a = Add(f, "Button", "A", "70")
             Dim b = Add(f, "Note", "B")
             SelectControl(a)
             Raise(b, "OnMouseMove", Mouse(MouseButtons.None, 1, 1))
             Assert.Contains("LOCK it", f.ToolTipNewControl.GetToolTip(b))
-            f.tipToolTipToggle.PerformClick()
+            f.mnuToolTipToggle.PerformClick()
             Assert.False(f.ToolTipNewControl.Active)
         End Using
     End Sub
@@ -330,13 +330,13 @@ Public Class JobTests
         Dim f = Start()
         f.SetBounds(20, 30, 790, 610)
         f.cboCtrlPropName.SelectedIndex = 3
-        f.tipToolTipToggle.PerformClick()
+        f.mnuToolTipToggle.PerformClick()
         f.btnClose.PerformClick()
         Using again = Start(keepSettings:=True)
             Assert.Equal(New Rectangle(20, 30, 790, 610), again.Bounds)
             Assert.Equal("Combo", again.cboCtrlPropName.SelectedItem)
-            Assert.False(again.tipToolTipToggle.Checked)
-            Assert.True(again.mnuDyanmicMove.Checked)
+            Assert.False(again.mnuToolTipToggle.Checked)
+            Assert.True(again.mnuOptionsDynamicMove.Checked)
         End Using
     End Sub
 

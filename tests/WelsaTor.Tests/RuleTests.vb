@@ -80,7 +80,7 @@ Public Class RuleTests
     <Fact>
     Public Sub APlacePartlyOutsideThePanelIsRefused()
         Using f = Start()
-            f.mnuDyanmicMove.PerformClick()
+            f.mnuOptionsDynamicMove.PerformClick()
             Dim btn = Add(f, "Button", "Go", "70")
             SelectControl(btn)
             Dim before As Point = btn.Location
