@@ -209,14 +209,14 @@ Partial Public Class frmMain
                 ' found is kept. With a single line it is used directly.
                 If UBound(TextLines) > 1 Then
                     For i As Integer = 0 To UBound(TextLines) - 1
-                        If intLength < CStr(TextLines(i)).Length Then
-                            intLength = CStr(TextLines(i)).Length
-                            strLongestText = CStr(TextLines(i))
+                        If intLength < TextLines(i).Length Then
+                            intLength = TextLines(i).Length
+                            strLongestText = TextLines(i)
                         End If
                     Next i
                 Else
-                    intLength = CStr(TextLines(0)).Length
-                    strLongestText = CStr(TextLines(0))
+                    intLength = TextLines(0).Length
+                    strLongestText = TextLines(0)
                 End If
 
                 iPanelNew += 1
@@ -369,16 +369,14 @@ Partial Public Class frmMain
         ' Centres within the part of Panel3 not covered by Panel2. Callers already pass half the
         ' control width, and it is halved again here. With Panel3 600, Panel2 200 and a control
         ' 100 wide, the caller passes 50 and gets 200 - 25 = 175.
-        Dim intWidth As Integer = (Panel3.Width - Panel2.Width) \ 2 - ControlWidth \ 2
-        Return intWidth
+        Return (Panel3.Width - Panel2.Width) \ 2 - ControlWidth \ 2
 
     End Function
 
     Private Function GetY(ByVal ControlHeight As Integer) As Integer
 
         ' Works like GetX on the vertical, taking Panel4's height off Panel3's.
-        Dim intHeight As Integer = (Panel3.Height - Panel4.Height) \ 2 - ControlHeight \ 2
-        Return intHeight
+        Return (Panel3.Height - Panel4.Height) \ 2 - ControlHeight \ 2
 
     End Function
 

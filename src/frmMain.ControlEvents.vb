@@ -131,7 +131,7 @@ Partial Public Class frmMain
 
         ' Passes the runtime type name, such as "GroupBox" or "TextBoxDouble". It does not pass
         ' the display name, such as "Box", that is shown in lblCtrlName.
-        Call EditControl(sender.GetType.Name.ToString)
+        Call EditControl(sender.GetType.Name)
         ' Set for any sender, even one that is not a direct child of Panel3 and so gets no
         ' highlight below.
         CurrentObject = sender

@@ -12,19 +12,17 @@ Partial Public Class frmMain
 
         'Declarations
         Dim clrControl1 As Color
-        Dim clrControl2 As Color
         Dim cntrlControl As Control
 
         clrControl1 = Me.BackColor
         For Each cntrlControl In Panel3.Controls
-            clrControl2 = cntrlControl.BackColor
             ' A red back colour marks the active control. Restoring the form colour releases it,
             ' so RedControl no longer finds it.
-            If clrControl2.Equals(Color.Red) Then
+            If cntrlControl.BackColor.Equals(Color.Red) Then
                 cntrlControl.BackColor = clrControl1
                 ' A GroupBox goes to the back so controls placed over it stay visible once they
                 ' are locked.
-                If cntrlControl.Name.ToString = "GroupBox" Then
+                If cntrlControl.Name = "GroupBox" Then
                     cntrlControl.SendToBack()
                 End If
                 cntrlControl.Enabled = False
@@ -52,7 +50,7 @@ Partial Public Class frmMain
             For Each cntrlControl In Panel3.Controls
                 ' GroupBoxes go to the back first so the controls placed inside them remain on
                 ' top.
-                If cntrlControl.Name.ToString = "GroupBox" Then
+                If cntrlControl.Name = "GroupBox" Then
                     cntrlControl.SendToBack()
                 End If
                 cntrlControl.Enabled = True
@@ -212,7 +210,7 @@ Partial Public Class frmMain
         If txtEditText.Text.Trim() = "" Then
             ' A blank text field falls back to the control's Name, so the line count below is at
             ' least one.
-            txtEditText.Text = RedControl.Name.ToString
+            txtEditText.Text = RedControl.Name
         End If
 
         'Local declarations
@@ -230,8 +228,6 @@ Partial Public Class frmMain
         Dim strLongestString As String
         Dim objStringSize2 As SizeF
         Dim lngXPos As Integer, lngYPos As Integer
-        Dim objRadioButtonSize As SizeF
-        Dim blnIsNotNumeric As Boolean
         Dim i1 As Integer, iLenText As Integer
         Dim i2 As Integer
         Dim i1Chk As Boolean
@@ -254,19 +250,19 @@ Partial Public Class frmMain
 
         If Not IsNothing(RedControl()) Then
 
-            Select Case RedControl.Name.ToString
+            Select Case RedControl.Name
 
                 ' These case names match the Name values given to controls when they are placed,
                 ' not their .NET types.
                 Case "GroupBox"
 
-                    RedControl.Text = txtEditText.Text.ToString
+                    RedControl.Text = txtEditText.Text
                     RedControl.Width = CInt(txtEditWidth.Text)
                     RedControl.Height = CInt(txtEditHeight.Text)
 
                 Case "Button"
 
-                    RedControl.Text = txtEditText.Text.ToString
+                    RedControl.Text = txtEditText.Text
                     RedControl.Width = CInt(txtEditWidth.Text)
 
                 Case "CheckBox"
@@ -279,7 +275,7 @@ Partial Public Class frmMain
                     ' measuring 60 wide gives a width of 80.
                     RedControl.Width = objStringSize.Width + 20
                     RedControl.Height = objStringSize.Height
-                    RedControl.Text = txtEditText.Text.ToString
+                    RedControl.Text = txtEditText.Text
 
                 Case "ComboBox"
 
@@ -313,7 +309,7 @@ Partial Public Class frmMain
                 Case "Label"
 
                     If txtEditText.Text = "Label" Then txtEditText.Text = "Note"
-                    RedControl.Text = txtEditText.Text.ToString
+                    RedControl.Text = txtEditText.Text
 
                 Case "PanelNew"
 
@@ -374,7 +370,6 @@ Partial Public Class frmMain
                         'Assign the index to the radio button tag
                         rdoRadio(iRadioButton).Tag = iRadioButton.ToString
                         rdoRadio(iRadioButton).Text = txtStr(i)
-                        objRadioButtonSize = objGraphics2.MeasureString(txtStr(i), Panel3.Font)
                         ' Every button gets the width of the longest option, so the options line
                         ' up with the panel width.
                         rdoRadio(iRadioButton).Width = objStringSize2.Width + 20
@@ -396,8 +391,7 @@ Partial Public Class frmMain
                 Case "TextBoxDouble"
 
                     'Make sure only double precision values or integer values are enterable
-                    blnIsNotNumeric = Not IsNumeric(txtEditText.Text)
-                    If blnIsNotNumeric Then
+                    If Not IsNumeric(txtEditText.Text) Then
                         MessageBox.Show("Only double precision values are allowed..." & vbCrLf & "Please enter the value again!", "Field Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         txtEditText.SelectionStart = 0
                         txtEditText.SelectionLength = txtEditText.Text.Length
@@ -406,7 +400,7 @@ Partial Public Class frmMain
                         ' user can correct the value.
                         Exit Sub
                     Else
-                        RedControl.Text = txtEditText.Text.ToString
+                        RedControl.Text = txtEditText.Text
                         RedControl.Width = CInt(txtEditWidth.Text)
                     End If
 
@@ -430,12 +424,12 @@ Partial Public Class frmMain
                         txtEditText.Focus()
                         Exit Sub
                     Else
-                        RedControl.Text = txtEditText.Text.ToString
+                        RedControl.Text = txtEditText.Text
                         RedControl.Width = CInt(txtEditWidth.Text)
                     End If
 
                 Case "TextBoxString"
-                    RedControl.Text = txtEditText.Text.ToString
+                    RedControl.Text = txtEditText.Text
                     RedControl.Width = txtEditWidth.Text
 
             End Select
@@ -623,8 +617,7 @@ Partial Public Class frmMain
         ' This returns the first red control. When there is none, the function ends without a
         ' Return and gives Nothing, which every caller tests first.
         For Each cntrlControl In Panel3.Controls
-            Dim clrControl2 = cntrlControl.BackColor
-            If clrControl2.Equals(Color.Red) Then
+            If cntrlControl.BackColor.Equals(Color.Red) Then
                 Return cntrlControl
             End If
         Next

@@ -588,10 +588,8 @@ Partial Public Class frmMain
         Dim objControl As Control
         Dim mvarOrigColor As System.Drawing.Color
         mvarOrigColor = Me.BackColor
-        Dim varColor As System.Drawing.Color
         For Each objControl In Panel3.Controls
-            varColor = objControl.BackColor
-            If varColor.Equals(Color.Red) Then
+            If objControl.BackColor.Equals(Color.Red) Then
                 objControl.BackColor = mvarOrigColor
                 Exit For
             End If

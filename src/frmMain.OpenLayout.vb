@@ -15,7 +15,6 @@ Partial Public Class frmMain
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click, btnOpen.Click
         ' This takes a file name from openString, checks for its existance.  If it exits it will 
         ' read it in and display it in the CurrentLayOut panel.
-        Dim strParse As String
         Dim I As Integer
 
         Dim tOpen As New TextFileIn
@@ -70,8 +69,7 @@ Partial Public Class frmMain
             For I = 0 To UBound(buffer)
                 ' Trailing CrLf pairs are removed so the last line of a section does not split
                 ' into an extra empty entry.
-                strParse = tOpen.TrimEndChr10(buffer(I))
-                buffer(I) = strParse
+                buffer(I) = tOpen.TrimEndChr10(buffer(I))
             Next
 
             ' Any failed conversion or missing field jumps to the single message below. Panel
@@ -103,14 +101,14 @@ Partial Public Class frmMain
                 For I = 3 To UBound(buffer)
                     strFaceLine = Split(buffer(I), ControlChars.CrLf)
                     ' A type name not listed here is skipped without any message.
-                    Select Case strFaceLine(0).ToString
+                    Select Case strFaceLine(0)
                         Case "GroupBox"
                             iGroupBox = iGroupBox + 1
                             grpBox(iGroupBox) = New GroupBox
                             ' The Tag holds the control's slot in its own array as text, so it
                             ' matches the array index only within one kind.
                             grpBox(iGroupBox).Tag = iGroupBox.ToString
-                            grpBox(iGroupBox).Text = strFaceLine(1).ToString
+                            grpBox(iGroupBox).Text = strFaceLine(1)
                             grpBox(iGroupBox).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             grpBox(iGroupBox).Width = CType(strFaceLine(4), Integer)
                             grpBox(iGroupBox).Height = CType(strFaceLine(5), Integer)
@@ -127,7 +125,7 @@ Partial Public Class frmMain
                             iButton = iButton + 1
                             btnButton(iButton) = New Button
                             btnButton(iButton).Tag = iButton.ToString
-                            btnButton(iButton).Text = strFaceLine(1).ToString
+                            btnButton(iButton).Text = strFaceLine(1)
                             btnButton(iButton).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             btnButton(iButton).Width = CType(strFaceLine(4), Integer)
                             ' Buttons always get height 20, and no height field is read for them.
@@ -143,11 +141,11 @@ Partial Public Class frmMain
                             iCheckBox = iCheckBox + 1
                             chkBox(iCheckBox) = New CheckBox
                             chkBox(iCheckBox).Tag = iCheckBox.ToString
-                            chkBox(iCheckBox).Text = strFaceLine(1).ToString
+                            chkBox(iCheckBox).Text = strFaceLine(1)
                             chkBox(iCheckBox).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             Dim g As Graphics = Me.CreateGraphics
                             Dim stringsize As SizeF
-                            stringsize = g.MeasureString(strFaceLine(1).ToString, Panel3.Font)
+                            stringsize = g.MeasureString(strFaceLine(1), Panel3.Font)
                             g.Dispose()
                             ' The extra 20 pixels leave room for the check glyph beside the
                             ' measured text, so a caption 60 pixels wide gives a box 80 wide.
@@ -217,7 +215,7 @@ Partial Public Class frmMain
                             iLabel = iLabel + 1
                             lblLabel(iLabel) = New Label
                             lblLabel(iLabel).Tag = iLabel.ToString
-                            lblLabel(iLabel).Text = strFaceLine(1).ToString
+                            lblLabel(iLabel).Text = strFaceLine(1)
                             lblLabel(iLabel).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             lblLabel(iLabel).AutoSize = True
                             lblLabel(iLabel).BringToFront()
@@ -284,7 +282,7 @@ Partial Public Class frmMain
                             iTextBoxDouble = iTextBoxDouble + 1
                             txtDouble(iTextBoxDouble) = New TextBoxDouble
                             txtDouble(iTextBoxDouble).Tag = iTextBoxDouble.ToString
-                            txtDouble(iTextBoxDouble).Text = strFaceLine(1).ToString
+                            txtDouble(iTextBoxDouble).Text = strFaceLine(1)
                             txtDouble(iTextBoxDouble).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             txtDouble(iTextBoxDouble).Width = CType(strFaceLine(4), Integer)
                             txtDouble(iTextBoxDouble).Name = "TextBoxDouble"
@@ -299,7 +297,7 @@ Partial Public Class frmMain
 
                             txtInteger(iTextBoxInteger) = New TextBoxInteger
                             txtInteger(iTextBoxInteger).Tag = iTextBoxInteger.ToString
-                            txtInteger(iTextBoxInteger).Text = strFaceLine(1).ToString
+                            txtInteger(iTextBoxInteger).Text = strFaceLine(1)
                             txtInteger(iTextBoxInteger).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             txtInteger(iTextBoxInteger).Width = CType(strFaceLine(4), Integer)
                             txtInteger(iTextBoxInteger).BringToFront()
@@ -313,7 +311,7 @@ Partial Public Class frmMain
                             iTextBoxString = iTextBoxString + 1
                             txtString(iTextBoxString) = New TextBoxString
                             txtString(iTextBoxString).Tag = iTextBoxString.ToString
-                            txtString(iTextBoxString).Text = strFaceLine(1).ToString
+                            txtString(iTextBoxString).Text = strFaceLine(1)
                             txtString(iTextBoxString).Location = New Point(CType(strFaceLine(2), Integer), CType(strFaceLine(3), Integer))
                             txtString(iTextBoxString).Width = CType(strFaceLine(4), Integer)
                             txtString(iTextBoxString).BringToFront()
@@ -384,14 +382,14 @@ Partial Public Class frmMain
 
         ' Display message, title, and default value, with the position set to Me.Left and Me.Top 
         ' relative to the parent form.
-        strInput = CStr(InputBox(strPrompt, strTitle, strDefault, Me.Left + 30, Me.Top + 70))
+        strInput = InputBox(strPrompt, strTitle, strDefault, Me.Left + 30, Me.Top + 70)
         ' InputBox returns an empty string on Cancel or empty input, which leaves the previous
         ' location unchanged.
         If strInput.Length > 0 Then
             ' Values outside 0 to 4, such as "7" or "-1", and text that is not a number are stored
             ' as "4".
             If Not IsNumeric(strInput) OrElse CType(strInput, Integer) < 0 OrElse CType(strInput, Integer) > 4 Then
-                strDialogLoc = CType(4, String)
+                strDialogLoc = "4"
             Else
                 strDialogLoc = strInput
             End If

@@ -45,95 +45,95 @@ Partial Public Class frmMain
         For Each ctl In Panel3.Controls
             ' Controls are matched by Name, not by type, so a control is saved only if its Name is
             ' exactly one of these strings. Any other control is skipped without output.
-            strClass = ctl.Name.ToString
+            strClass = ctl.Name
             Select Case strClass
                 ' The number of value lines depends on the type. Button has no height, CheckBox
                 ' and Label have only a position, and PanelNew has no text line. A reader has to
                 ' expect the same count for each type name.
                 Case Is = "GroupBox"
                     strWork += "GroupBox" + vbCrLf
-                    strWork += CType(ctl, GroupBox).Text + vbCrLf
-                    strWork += CType(ctl, GroupBox).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, GroupBox).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, GroupBox).Width.ToString + vbCrLf
-                    strWork += CType(ctl, GroupBox).Height.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
+                    strWork += ctl.Height.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "Button"
                     strWork += "Button" + vbCrLf
-                    strWork += CType(ctl, Button).Text + vbCrLf
-                    strWork += CType(ctl, Button).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, Button).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, Button).Width.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "CheckBox"
                     strWork += "CheckBox" + vbCrLf
-                    strWork += CType(ctl, CheckBox).Text + vbCrLf
-                    strWork += CType(ctl, CheckBox).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, CheckBox).Location.Y.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "ComboBox"
                     strWork += "ComboBox" + vbCrLf
                     ' All items go on one line joined by "##", for example "A##B##C".
                     For i = 0 To CType(ctl, ComboBox).Items.Count - 1
-                        strWork = CStr(strWork & (CType(ctl, ComboBox).Items(i) & "##"))
+                        strWork = strWork & (CType(ctl, ComboBox).Items(i) & "##")
                     Next
                     ' This drops the "##" after the last item.
                     If CType(ctl, ComboBox).Items.Count > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)
                     strWork += vbCrLf
-                    strWork += CType(ctl, ComboBox).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, ComboBox).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, ComboBox).Width.ToString + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "ListBox"
                     strWork += "ListBox" + vbCrLf
                     For i = 0 To CType(ctl, ListBox).Items.Count - 1
-                        strWork = CStr(strWork & (CType(ctl, ListBox).Items(i) & "##"))
+                        strWork = strWork & (CType(ctl, ListBox).Items(i) & "##")
                     Next
                     If CType(ctl, ListBox).Items.Count > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)
                     strWork += vbCrLf
-                    strWork += CType(ctl, ListBox).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, ListBox).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, ListBox).Width.ToString + vbCrLf
-                    strWork += CType(ctl, ListBox).Height.ToString + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
+                    strWork += ctl.Height.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "Label"
                     strWork += "Label" + vbCrLf
-                    strWork += CType(ctl, Label).Text + vbCrLf
-                    strWork += CType(ctl, Label).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, Label).Location.Y.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "TextBoxDouble"
                     strWork += "TextBoxDouble" + vbCrLf
-                    strWork += CType(ctl, TextBoxDouble).Text + vbCrLf
-                    strWork += CType(ctl, TextBoxDouble).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxDouble).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxDouble).Width.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "TextBoxInteger"
                     strWork += "TextBoxInteger" + vbCrLf
-                    strWork += CType(ctl, TextBoxInteger).Text + vbCrLf
-                    strWork += CType(ctl, TextBoxInteger).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxInteger).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxInteger).Width.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "TextBoxString"
                     strWork += "TextBoxString" + vbCrLf
-                    strWork += CType(ctl, TextBoxString).Text + vbCrLf
-                    strWork += CType(ctl, TextBoxString).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxString).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, TextBoxString).Width.ToString + vbCrLf
+                    strWork += ctl.Text + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
                     strWork += "*****" + vbCrLf
                 Case Is = "PanelNew"
                     strWork += "PanelNew" + vbCrLf
-                    strWork += CType(ctl, PanelNew).Location.X.ToString + vbCrLf
-                    strWork += CType(ctl, PanelNew).Location.Y.ToString + vbCrLf
-                    strWork += CType(ctl, PanelNew).Width.ToString + vbCrLf
-                    strWork += CType(ctl, PanelNew).Height.ToString + vbCrLf
+                    strWork += ctl.Location.X.ToString + vbCrLf
+                    strWork += ctl.Location.Y.ToString + vbCrLf
+                    strWork += ctl.Width.ToString + vbCrLf
+                    strWork += ctl.Height.ToString + vbCrLf
                     i = 0
-                    cnt = CType(ctl, PanelNew).Controls.Count
+                    cnt = ctl.Controls.Count
                     ' The Text of each child control is joined by "##" on the line after the
                     ' panel's size.
-                    For Each ctlW As Control In CType(ctl, PanelNew).Controls
+                    For Each ctlW As Control In ctl.Controls
                         strWork += ctlW.Text + "##"
                     Next
                     If cnt > 0 Then strWork = strWork.Substring(0, strWork.Length - 2)

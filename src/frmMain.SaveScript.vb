@@ -54,60 +54,60 @@ Partial Public Class frmMain
             ' Dispatch is on the control's Name, not its type. A control reaches a case only if
             ' its Name matches one of these strings exactly, and the cast inside that case then
             ' assumes the matching type.
-            Select Case ctl.Name.ToString
+            Select Case ctl.Name
                 Case "GroupBox"
                     intIndex = intIndex + 1
                     ' intX takes the vertical coordinate (Location.Y) and intY takes the
                     ' horizontal one (Location.X). The script expects vertical first, so they are
                     ' emitted in that order. Example: Location.Y = 148 gives (148 - 18) / 13 =
                     ' 10.00.
-                    intX = CType(ctl, GroupBox).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, GroupBox).Location.X
-                    intHeight = CType(ctl, GroupBox).Height
-                    intWidth = CType(ctl, GroupBox).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intHeight = ctl.Height
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_box " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & Format((intHeight / sngScaleY), "0.00") & ", "  'height
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'width
-                    strDialogDim = strDialogDim & """" & CType(ctl, GroupBox).Text & """" & ", " & ", " & ", " & vbCrLf
+                    strDialogDim = strDialogDim & """" & ctl.Text & """" & ", " & ", " & ", " & vbCrLf
 
                 ' Unlike the other controls, the button's test is written active rather than
                 ' commented out, so each button gets a live if (intError == n) block in the
                 ' script.
                 Case "Button" 'BUTTON
                     intIndex = intIndex + 1
-                    intX = CType(ctl, Button).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, Button).Location.X
-                    intWidth = CType(ctl, Button).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_button " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'width
-                    strDialogDim = strDialogDim & """" & CType(ctl, Button).Text & """" & ", " & ", " & ", " & vbCrLf
+                    strDialogDim = strDialogDim & """" & ctl.Text & """" & ", " & ", " & ", " & vbCrLf
 
                     'The if statement below is only true when DG_RET_ON_SEL is set in the dg_add_... statement
                     strSelectionList = strSelectionList & "if (intError == " & intIndex & ")" & vbCrLf
-                    strSelectionList = strSelectionList & "    MessageBox " & """" & "You have clicked the " & "'" & "Button" & "'" & " named " & CType(ctl, Button).Text & " \n SELVAVO code has to be added" & """" & ", 0" & vbCrLf
+                    strSelectionList = strSelectionList & "    MessageBox " & """" & "You have clicked the " & "'" & "Button" & "'" & " named " & ctl.Text & " \n SELVAVO code has to be added" & """" & ", 0" & vbCrLf
                     strSelectionList = strSelectionList & "    // Delete or comment out the line above and add the code for your Button click" & vbCrLf & vbCrLf
 
                 Case "CheckBox"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, CheckBox).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, CheckBox).Location.X
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
                     strDialogDim = strDialogDim & "dg_add_check " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
-                    strDialogDim = strDialogDim & "0, " & """" & CType(ctl, CheckBox).Text & """" & ", " & ", " & ", " & vbCrLf
+                    strDialogDim = strDialogDim & "0, " & """" & ctl.Text & """" & ", " & ", " & ", " & vbCrLf
 
                     'The if statement below is only true when DG_RET_ON_SEL is set in the dg_add_... statement
                     strSelectionList = strSelectionList & "//For the next if statement below to work, DG_RET_ON_SEL has to be added to the end of" & vbCrLf
                     strSelectionList = strSelectionList & "//the following line above (behind the last comma): dg_add_check " & strVar & ", " & intIndex & " ...." & vbCrLf
                     strSelectionList = strSelectionList & "//if (intError == " & intIndex & ")" & vbCrLf
-                    strSelectionList = strSelectionList & "    //MessageBox " & """" & "You have clicked the " & "'" & "Check" & "'" & " named " & CType(ctl, CheckBox).Text & """" & ", 0" & vbCrLf
+                    strSelectionList = strSelectionList & "    //MessageBox " & """" & "You have clicked the " & "'" & "Check" & "'" & " named " & ctl.Text & """" & ", 0" & vbCrLf
                     strSelectionList = strSelectionList & "    // See dg_set_check setting in the SELVAVO documentation" & vbCrLf
                     strSelectionList = strSelectionList & "    // to set the Check Box value." & vbCrLf & vbCrLf
 
@@ -117,18 +117,18 @@ Partial Public Class frmMain
                     strGetDialogVariables = strGetDialogVariables & "intCheck" & intIndex & " = @error //0 if unchecked, 1 if checked" & vbCrLf & vbCrLf
                 Case "ComboBox"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, ComboBox).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, ComboBox).Location.X
-                    intHeight = CType(ctl, ComboBox).Height
-                    intWidth = CType(ctl, ComboBox).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intHeight = ctl.Height
+                    intWidth = ctl.Width
                     ' Items.Count - 1 is the last item index. With no items it is -1, and the loop
                     ' writes no entries.
                     intNumberOfEntries = CType(ctl, ComboBox).Items.Count - 1
                     'Adding the SLIST selection code
-                    strListBoxEntries = strListBoxEntries & "SLIST $$" & ctl.Name.ToString & intIndex.ToString
+                    strListBoxEntries = strListBoxEntries & "SLIST $$" & ctl.Name & intIndex.ToString
                     strListBoxEntries = strListBoxEntries & "[0]" & vbCrLf
                     For i = 0 To intNumberOfEntries
-                        strListBoxEntries = strListBoxEntries & "$$" & ctl.Name.ToString & intIndex.ToString & "[" & i.ToString & "] = " & """" & CType(ctl, ComboBox).Items(i).ToString & """" & vbCrLf
+                        strListBoxEntries = strListBoxEntries & "$$" & ctl.Name & intIndex.ToString & "[" & i.ToString & "] = " & """" & CType(ctl, ComboBox).Items(i).ToString & """" & vbCrLf
                     Next i
                     strListBoxEntries = strListBoxEntries & vbCrLf
 
@@ -140,7 +140,7 @@ Partial Public Class frmMain
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'length
                     ' The first item is shown as the combo's starting entry; a combo with no items
                     ' starts empty.
-                    strDialogDim = strDialogDim & "1, """ & If(CType(ctl, ComboBox).Items.Count > 0, CType(ctl, ComboBox).Items(0).ToString, "") & """" & ", , $$" & ctl.Name.ToString & intIndex.ToString & ", , , " & vbCrLf
+                    strDialogDim = strDialogDim & "1, """ & If(CType(ctl, ComboBox).Items.Count > 0, CType(ctl, ComboBox).Items(0).ToString, "") & """" & ", , $$" & ctl.Name & intIndex.ToString & ", , , " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "INT intCombo" & intIndex & vbCrLf
@@ -149,21 +149,21 @@ Partial Public Class frmMain
                     strGetDialogVariables = strGetDialogVariables & "STRING $strCombo" & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "dg_get_combo_string " & strVar & ", intCombo" & intIndex & vbCrLf
                     ' The text is taken from the SLIST entry at the selected index.
-                    strGetDialogVariables = strGetDialogVariables & "SPRINT $strCombo" & intIndex & ", " & """" & "%s" & """" & ", " & "$$" & ctl.Name.ToString & intIndex.ToString & "[intCombo" & intIndex & "]" & vbCrLf
+                    strGetDialogVariables = strGetDialogVariables & "SPRINT $strCombo" & intIndex & ", " & """" & "%s" & """" & ", " & "$$" & ctl.Name & intIndex.ToString & "[intCombo" & intIndex & "]" & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "// $strCombo" & intIndex & " holds the text that had been selected." & vbCrLf & vbCrLf
 
                 Case "ListBox"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, ListBox).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, ListBox).Location.X
-                    intHeight = CType(ctl, ListBox).Height
-                    intWidth = CType(ctl, ListBox).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intHeight = ctl.Height
+                    intWidth = ctl.Width
                     intNumberOfEntries = CType(ctl, ListBox).Items.Count - 1
                     'Adding the SLIST selection code
-                    strListBoxEntries = strListBoxEntries & "SLIST $$" & ctl.Name.ToString & intIndex.ToString
+                    strListBoxEntries = strListBoxEntries & "SLIST $$" & ctl.Name & intIndex.ToString
                     strListBoxEntries = strListBoxEntries & "[0]" & vbCrLf
                     For i = 0 To intNumberOfEntries
-                        strListBoxEntries = strListBoxEntries & "$$" & ctl.Name.ToString & intIndex.ToString & "[" & i.ToString & "] = " & """" & CType(ctl, ListBox).Items(i).ToString & """" & vbCrLf
+                        strListBoxEntries = strListBoxEntries & "$$" & ctl.Name & intIndex.ToString & "[" & i.ToString & "] = " & """" & CType(ctl, ListBox).Items(i).ToString & """" & vbCrLf
                     Next i
                     strListBoxEntries = strListBoxEntries & vbCrLf
 
@@ -173,13 +173,13 @@ Partial Public Class frmMain
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & Format((intHeight / sngScaleY), "0.00") & ", "  'height
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'width
-                    strDialogDim = strDialogDim & ", " & "$$" & ctl.Name.ToString & intIndex.ToString & ", , , " & vbCrLf
+                    strDialogDim = strDialogDim & ", " & "$$" & ctl.Name & intIndex.ToString & ", , , " & vbCrLf
 
                     'The if statement below is only true when DG_RET_ON_SEL is set in the dg_add_... statement
                     strSelectionList = strSelectionList & "//For the next if statement below to work, DG_RET_ON_SEL has to be added to the end of" & vbCrLf
                     strSelectionList = strSelectionList & "//the following line above (behind the last comma): dg_add_list " & strVar & ", " & intIndex & " ...." & vbCrLf
                     strSelectionList = strSelectionList & "//if (intError == " & intIndex & ")" & vbCrLf
-                    strSelectionList = strSelectionList & "    //MessageBox " & """" & "You have clicked the " & "'" & "List" & "'" & " named " & "$$" & ctl.Name.ToString & intIndex.ToString & """" & ", 0" & vbCrLf
+                    strSelectionList = strSelectionList & "    //MessageBox " & """" & "You have clicked the " & "'" & "List" & "'" & " named " & "$$" & ctl.Name & intIndex.ToString & """" & ", 0" & vbCrLf
                     strSelectionList = strSelectionList & "    // See dg_set_list and dg_set_list_text" & vbCrLf
                     strSelectionList = strSelectionList & "    // settings in the SELVAVO documentation" & vbCrLf
                     strSelectionList = strSelectionList & "    // to get or set the List Box values." & vbCrLf & vbCrLf
@@ -189,20 +189,20 @@ Partial Public Class frmMain
                     strGetDialogVariables = strGetDialogVariables & "dg_get_list " & strVar & ", " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "intList" & intIndex & " = @error // Gets index of the selected entry in the List box." & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "STRING $strList" & intIndex & vbCrLf
-                    strGetDialogVariables = strGetDialogVariables & "SPRINT $strList" & intIndex & ", " & """" & "%s" & """" & ", " & "$$" & ctl.Name.ToString & intIndex.ToString & "[intList" & intIndex & "]" & vbCrLf
+                    strGetDialogVariables = strGetDialogVariables & "SPRINT $strList" & intIndex & ", " & """" & "%s" & """" & ", " & "$$" & ctl.Name & intIndex.ToString & "[intList" & intIndex & "]" & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "// $strList" & intIndex & " holds the text that had been selected." & vbCrLf & vbCrLf
                     'now make the First Entry the initially selected
                     strExecuteList = strExecuteList & "dg_set_list " & strVar & ", " & intIndex & ", 0" & vbCrLf 'The last value is 0 as it starts with 0 for the first entry
                 Case "Label"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, Label).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, Label).Location.X
-                    intWidth = CType(ctl, Label).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_note " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
-                    strDialogDim = strDialogDim & """" & CType(ctl, Label).Text & """" & ", " & ", " & ", " & vbCrLf
+                    strDialogDim = strDialogDim & """" & ctl.Text & """" & ", " & ", " & ", " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "STRING $strNote" & intIndex & vbCrLf
@@ -211,10 +211,10 @@ Partial Public Class frmMain
                     strGetDialogVariables = strGetDialogVariables & "SPRINT $strNote" & intIndex & ", " & """" & "%s" & """" & ", @strdat" & vbCrLf & vbCrLf
 
                 Case "PanelNew" 'RADIOS BUTTONS
-                    Dim x As Integer = CType(ctl, PanelNew).Controls.Count
+                    Dim x As Integer = ctl.Controls.Count
                     intIndex = intIndex + 1
-                    intX = CType(ctl, PanelNew).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, PanelNew).Location.X
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
                     'Adding the SLIST selection code
                     strListBoxEntries = strListBoxEntries & "SLIST $$Radio" & intIndex.ToString
                     strListBoxEntries = strListBoxEntries & "[0]" & vbCrLf
@@ -223,9 +223,9 @@ Partial Public Class frmMain
                     Dim j As Integer = -1
                     ' Radio entries follow the order of the PanelNew's Controls. j starts at -1 so
                     ' the first button is [0], and every child is cast to RadioButton.
-                    For Each ctl2 As Control In CType(ctl, PanelNew).Controls
+                    For Each ctl2 As Control In ctl.Controls
                         j = j + 1
-                        strListBoxEntries = strListBoxEntries & strListName & "[" & j.ToString & "] = " & """" & CType(ctl2, RadioButton).Text & """" & vbCrLf
+                        strListBoxEntries = strListBoxEntries & strListName & "[" & j.ToString & "] = " & """" & ctl2.Text & """" & vbCrLf
                     Next ctl2
                     strListBoxEntries = strListBoxEntries & vbCrLf
 
@@ -254,9 +254,9 @@ Partial Public Class frmMain
 
                 Case "TextBoxDouble"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, TextBoxDouble).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, TextBoxDouble).Location.X
-                    intWidth = CType(ctl, TextBoxDouble).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_text_double " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
@@ -265,7 +265,7 @@ Partial Public Class frmMain
                     strDialogDim = strDialogDim & """" & "%f" & """" & ", "
                     ' The double's text is written without quotes as a numeric argument, whereas
                     ' TextBoxString text is quoted. An empty box leaves the argument empty.
-                    strDialogDim = strDialogDim & CType(ctl, TextBoxDouble).Text & ", , , " & vbCrLf
+                    strDialogDim = strDialogDim & ctl.Text & ", , , " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "DOUBLE dblDouble" & intIndex & vbCrLf
@@ -274,16 +274,16 @@ Partial Public Class frmMain
 
                 Case "TextBoxInteger"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, TextBoxInteger).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, TextBoxInteger).Location.X
-                    intWidth = CType(ctl, TextBoxInteger).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_text_int " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'length
                     strDialogDim = strDialogDim & """" & "%d" & """" & ", "
-                    strDialogDim = strDialogDim & CType(ctl, TextBoxInteger).Text & ", , , " & vbCrLf
+                    strDialogDim = strDialogDim & ctl.Text & ", , , " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "INT intInteger" & intIndex & vbCrLf
@@ -292,16 +292,16 @@ Partial Public Class frmMain
 
                 Case "TextBoxString"
                     intIndex = intIndex + 1
-                    intX = CType(ctl, TextBoxString).Location.Y - 18 '18 due to the Note part which has to be substracted from the value
-                    intY = CType(ctl, TextBoxString).Location.X
-                    intWidth = CType(ctl, TextBoxString).Width
+                    intX = ctl.Location.Y - 18 '18 due to the Note part which has to be substracted from the value
+                    intY = ctl.Location.X
+                    intWidth = ctl.Width
                     strDialogDim = strDialogDim & "dg_add_text_string " & strVar & ", "
                     strDialogDim = strDialogDim & intIndex.ToString & ", "
                     strDialogDim = strDialogDim & Format((intX / sngScaleY), "0.00") & ", " 'vertical position
                     strDialogDim = strDialogDim & Format((intY / sngScaleX), "0.00") & ", " 'Horizontal position
                     strDialogDim = strDialogDim & Format((intWidth / sngScaleX), "0.00") & ", " 'length
                     strDialogDim = strDialogDim & ", "
-                    strDialogDim = strDialogDim & """" & CType(ctl, TextBoxString).Text & """" & ", , , " & vbCrLf
+                    strDialogDim = strDialogDim & """" & ctl.Text & """" & ", , , " & vbCrLf
 
                     strGetDialogVariables = strGetDialogVariables & "// Get setting for " & strVar & " Index " & intIndex & vbCrLf
                     strGetDialogVariables = strGetDialogVariables & "STRING $strString" & intIndex & vbCrLf
