@@ -103,8 +103,8 @@ Partial Public Class frmMain
         Dim strMessage As String
         Dim strTitle As String
         Dim strDefault As String
-        Dim lngXPos As Integer
-        Dim lngYPos As Integer
+        Dim intXPos As Integer
+        Dim intYPos As Integer
 
         'Set Message, Title, the default selected text and
         'the location of the inputbox
@@ -112,12 +112,12 @@ Partial Public Class frmMain
         strTitle = "Dialog Box Name change"
         strDefault = lblTitle.Text
         ' The input box opens 30 pixels right of and 70 pixels below the form's top-left corner.
-        lngXPos = Me.Left + 30
-        lngYPos = Me.Top + 70
+        intXPos = Me.Left + 30
+        intYPos = Me.Top + 70
 
         'Validate the input if nothing was entered 
         'then keep old Dialog Box name
-        lblTitle.Text = (InputBox(strMessage, strTitle, strDefault, lngXPos, lngYPos))
+        lblTitle.Text = (InputBox(strMessage, strTitle, strDefault, intXPos, intYPos))
         ' InputBox returns an empty string when the user cancels, so a blank or whitespace-only
         ' answer keeps the old title.
         If Trim(lblTitle.Text).Length <= 0 Then
@@ -227,7 +227,7 @@ Partial Public Class frmMain
         Dim objGraphics2 As Graphics
         Dim strLongestString As String
         Dim objStringSize2 As SizeF
-        Dim lngXPos As Integer, lngYPos As Integer
+        Dim intXPos As Integer, intYPos As Integer
         Dim i1 As Integer, iLenText As Integer
         Dim i2 As Integer
         Dim i1Chk As Boolean
@@ -354,8 +354,8 @@ Partial Public Class frmMain
                     ' The height allows 16.25 per line. For example, 4 lines give a height of 65.
                     CType(CurrentObject, PanelNew).Height = (intNumberOfLines * 16.25)
 
-                    lngXPos = 0
-                    lngYPos = 0
+                    intXPos = 0
+                    intYPos = 0
 
                     'Create all the radio buttons
                     For i = 0 To intNumberOfLines - 1
@@ -377,11 +377,11 @@ Partial Public Class frmMain
                         ' Buttons are disabled so that clicking them in the designer does not
                         ' change the selection.
                         rdoRadio(iRadioButton).Enabled = False
-                        rdoRadio(iRadioButton).Location = New Point(lngXPos, lngYPos)
+                        rdoRadio(iRadioButton).Location = New Point(intXPos, intYPos)
 
-                        ' lngYPos is an Integer, so each sum is rounded. The positions come out as
+                        ' intYPos is an Integer, so each sum is rounded. The positions come out as
                         ' 0, 16, 32, 48 rather than multiples of 16.25.
-                        lngYPos = lngYPos + 16.25
+                        intYPos = intYPos + 16.25
 
                         CType(CurrentObject, PanelNew).Controls.Add(rdoRadio(iRadioButton))
 

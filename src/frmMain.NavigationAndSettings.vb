@@ -3,11 +3,11 @@ Imports System.Text.RegularExpressions
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Pannel3 image"
+#Region "Panel3 placement"
     Private Sub Panel3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel3.MouseDown
         If e.Button = MouseButtons.Left Then
-            Dim mvarOrigColor As System.Drawing.Color
-            mvarOrigColor = Me.BackColor
+            Dim clrOrigColor As System.Drawing.Color
+            clrOrigColor = Me.BackColor
             If Not IsNothing(RedControl) Then
                 GetPanel3WidthHeight()
                 ' A placement is refused unless both the right and the bottom edge fall strictly
@@ -19,7 +19,7 @@ Partial Public Class frmMain
                     ' selection mark. The control gets the form's color, not whatever color it had
                     ' before.
                     RedControl.Enabled = True
-                    RedControl.BackColor = mvarOrigColor
+                    RedControl.BackColor = clrOrigColor
                     tbControl.SelectedIndex = 0
                     lblCtrlName.Text = String.Empty
                 Else
@@ -539,20 +539,20 @@ Partial Public Class frmMain
     Private Sub btnUnlockOne_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUnlockOne.Click, mnuUnlockSglControl.Click
         Dim intAnswer As DialogResult
         Dim objControl As Control
-        Dim mvarOrigColor As System.Drawing.Color
-        mvarOrigColor = Me.BackColor
+        Dim clrOrigColor As System.Drawing.Color
+        clrOrigColor = Me.BackColor
         For Each objControl In Panel3.Controls
             If objControl.Enabled = False Then
                 objControl.BackColor = Color.Blue
                 intAnswer = MessageBox.Show("Is the blue Control the one you want to unlock?" & vbCrLf & "(Keep in mind the blue Control could be behind" & vbCrLf & "this Message Box)", "Unlock Control", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
                 If intAnswer = DialogResult.Yes Then
                     objControl.Enabled = True
-                    objControl.BackColor = mvarOrigColor
+                    objControl.BackColor = clrOrigColor
                     Exit For
                 ElseIf intAnswer = DialogResult.No Then
-                    objControl.BackColor = mvarOrigColor
+                    objControl.BackColor = clrOrigColor
                 Else 'intAnswer=DialogResult.Cancel
-                    objControl.BackColor = mvarOrigColor
+                    objControl.BackColor = clrOrigColor
                     Exit Sub
                 End If
             End If
@@ -586,11 +586,11 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub DeSelectRedControl()
         Dim objControl As Control
-        Dim mvarOrigColor As System.Drawing.Color
-        mvarOrigColor = Me.BackColor
+        Dim clrOrigColor As System.Drawing.Color
+        clrOrigColor = Me.BackColor
         For Each objControl In Panel3.Controls
             If objControl.BackColor.Equals(Color.Red) Then
-                objControl.BackColor = mvarOrigColor
+                objControl.BackColor = clrOrigColor
                 Exit For
             End If
         Next
