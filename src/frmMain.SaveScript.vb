@@ -52,8 +52,8 @@ Partial Public Class frmMain
         ' panel renumbers every index in the generated script.
         For Each ctl As Control In Panel3.Controls
             ' Dispatch is on the control's Name, not its type. A control reaches a case only if
-            ' its Name matches one of these strings exactly, and the cast inside that case then
-            ' assumes the matching type.
+            ' its Name matches one of these strings exactly, and the Combo and List cases then
+            ' cast it to their type to read its items.
             Select Case ctl.Name
                 Case "GroupBox"
                     intIndex = intIndex + 1
@@ -222,7 +222,7 @@ Partial Public Class frmMain
                     Dim strListName As String = "$$Radio" & intIndex.ToString
                     Dim j As Integer = -1
                     ' Radio entries follow the order of the PanelNew's Controls. j starts at -1 so
-                    ' the first button is [0], and every child is cast to RadioButton.
+                    ' the first button is [0].
                     For Each ctl2 As Control In ctl.Controls
                         j = j + 1
                         strListBoxEntries = strListBoxEntries & strListName & "[" & j.ToString & "] = " & """" & ctl2.Text & """" & vbCrLf
